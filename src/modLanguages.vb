@@ -94,7 +94,7 @@ Module modLanguages
 	Public Const gcEnglishBelize As Short = &H2809s 
 	Public Const gcEnglishCanadian As Short = &H1009s 
 	Public Const gcEnglishCaribbean As Short = &H2409s 
-	Public Const gcEnglishIreland As Short = &H1813s 
+	Public Const gcEnglishIreland As Short = &H1809s 
 	Public Const gcEnglishJamaica As Short = &H2009s 
 	Public Const gcEnglishNewZealand As Short = &H1409s 
 	Public Const gcEnglishPhilippines As Short = &H3409s 

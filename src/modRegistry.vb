@@ -733,9 +733,8 @@ MoveRegistryPath_Error:
         Dim MyKey As RegistryKey
 
         On Error GoTo WriteToRegistry_Error
-        ' OpenSubKey does not create the key. For a missing path it returns Nothing, SetValue then
-        ' raises, and the write is dropped without notice.
-        MyKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(LOCAL_MACHINE_PATH & AppName & "\" & Section, True)
+        ' Like SaveSetting, this creates the key when it is missing.
+        MyKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(LOCAL_MACHINE_PATH & AppName & "\" & Section)
 
         MyKey.SetValue(Key, Setting)
 
@@ -756,10 +755,10 @@ WriteToRegistry_Error:
 
         On Error GoTo ReadFromRegistry_Error
         ' A missing key gives Nothing, and the error path then returns Default_Renamed. A missing
-        ' value in an existing key returns "" instead, never the default.
+        ' value in an existing key returns the default as well.
         MyKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(LOCAL_MACHINE_PATH & AppName & "\" & Section)
 
-        ReadFromRegistry = CStr(MyKey.GetValue(Key, ""))
+        ReadFromRegistry = CStr(MyKey.GetValue(Key, Default_Renamed))
 
 ReadFromRegistry_Exit:
         On Error Resume Next
