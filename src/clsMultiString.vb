@@ -32,6 +32,18 @@
     Private Const APP_NAME As String = "RPS"
     Private Const LIB_FOLDER As String = "Lib"
 
+    ''' <summary>
+    ''' The caller's error object, to which every method logs its errors.
+    ''' </summary>
+    Public Property ErrObj() As Object
+        Get
+            ErrObj = m_ErrObj
+        End Get
+        Set(ByVal Value As Object)
+            m_ErrObj = Value
+        End Set
+    End Property
+
     Public Function GetMultiStringBASE(ByVal Index As Short) As String
         On Error GoTo er_Renamed
         ' This replaces the handler set above, so a missing key or resource file does not reach
@@ -362,5 +374,9 @@ er_Renamed:
         m_StringSPECIAL = Nothing
         m_StringERROR = Nothing
         m_ErrObj = Nothing
+    End Sub
+    Protected Overrides Sub Finalize()
+        Class_Terminate_Renamed()
+        MyBase.Finalize()
     End Sub
 End Class
