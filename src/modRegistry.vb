@@ -434,7 +434,6 @@ GetSettingBufferL_Error:
         ' The byte count is four per element: three Integers write 12 bytes. The array must be
         ' zero-based and non-empty.
         lResult = RegSetValueEx(lhKey, szValue, 0, REG_BINARY, laData(0), (UBound(laData) + 1) * 4)
-        lResult = RegCloseKey(lhKey)
 
 SaveSettingBufferL_CloseKey:
         On Error Resume Next
@@ -658,11 +657,12 @@ GetValues_Error:
                 ' Every value is written as REG_SZ whatever its type in the source. The text comes
                 ' from GetValues, which reads into buffers of BUFFER_SIZE characters.
                 lResult = RegSetValueEx(lhKey, szValue, 0, REG_SZ, szValueData, Len(szValueData))
+                If lResult <> 0 Then Exit For
             Next lIndex
         End If
-        ' This also returns 0 when GetValues could not open the source. In that case nothing is
-        ' written and lhKey stays 0 for the close below.
-        CopyRegistryKey = 0
+        ' Nonzero when the source could not be read, or the destination key could not be created
+        ' or a value not written; lhKey stays 0 for the close below when nothing was created.
+        CopyRegistryKey = lResult
 
 CopyRegistryKey_CloseKey:
         On Error Resume Next
@@ -699,14 +699,16 @@ CopyRegistryKey_Error:
         If lResult = 0 Then
             For Each oKey In colKeys
                 ' Subkeys are moved first, depth first, so each key has already lost its children
-                ' by the time its own values are copied and DeleteSettingKey removes it.
+                ' by the time its own values are copied and DeleteSettingKey removes it. A subkey
+                ' that fails to move ends the move and keeps its parent.
                 lResult = MoveRegistryPath(lFromKey, szFromPath & "\" & oKey, lToKey, szToPath & "\" & oKey)
+                If lResult <> 0 Then Exit For
             Next
-            lResult = CopyRegistryKey(lFromKey, szFromPath, lToKey, szToPath)
-            ' The source key is deleted whatever CopyRegistryKey returned.
-            DeleteSettingKey(lFromKey, szFromPath)
+            If lResult = 0 Then lResult = CopyRegistryKey(lFromKey, szFromPath, lToKey, szToPath)
+            ' The source key is deleted only when its subkeys and values were copied.
+            If lResult = 0 Then DeleteSettingKey(lFromKey, szFromPath)
         End If
-        MoveRegistryPath = 0
+        MoveRegistryPath = lResult
 
 MoveRegistryPath_CloseKey:
         On Error Resume Next
@@ -740,6 +742,7 @@ MoveRegistryPath_Error:
 
 WriteToRegistry_Exit:
         On Error Resume Next
+        MyKey.Close()
         Exit Sub
 
 WriteToRegistry_Error:
@@ -762,6 +765,7 @@ WriteToRegistry_Error:
 
 ReadFromRegistry_Exit:
         On Error Resume Next
+        MyKey.Close()
         Exit Function
 
 ReadFromRegistry_Error:
