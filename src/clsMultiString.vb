@@ -298,14 +298,14 @@ er_Renamed:
         End If
 
         ' set the .Net panel first
-        Dim m_szDotNetPanel As Short
-        m_szDotNetPanel = CShort(ReadFromRegistry(APP_NAME, "Setup", "DotNetPanel", "-1"))
-        If m_szDotNetPanel = -1 Then
+        Dim iDotNetPanel As Short
+        iDotNetPanel = CShort(ReadFromRegistry(APP_NAME, "Setup", "DotNetPanel", "-1"))
+        If iDotNetPanel = -1 Then
             WriteToRegistry(APP_NAME, "Setup", "DotNetPanel", "1")
-            m_szDotNetPanel = 1
+            iDotNetPanel = 1
         End If
         ' With the .NET panel turned off, 1049 is replaced by 1033.
-        If m_szDotNetPanel = 0 And m_szLanguageID = "1049" Then
+        If iDotNetPanel = 0 And m_szLanguageID = "1049" Then
             m_szLanguageID = "1033"
         End If
 
