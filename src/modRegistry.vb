@@ -142,7 +142,7 @@ SaveSettingLong_Error:
 
         If lResult = 0 Then
             If lValueType = REG_SZ Then
-                sData = New String(CChar(" "), lDataBufferSize)
+                sData = New String(" "c, lDataBufferSize)
                 lResult = RegQueryValueEx(lhKey, szValue, 0, 0, sData, lDataBufferSize)
 
                 ' The string is cut at the first null: "abc" reports 4 bytes, reads "abc" plus
@@ -236,7 +236,6 @@ SaveSettingMultiString_Error:
         Dim iData() As Byte
         Dim lhKey As Integer
         Dim lResult As Integer
-        Dim lData As Integer
         Dim lValueType As Integer
         Dim lDataBufferSize As Integer
 
@@ -308,16 +307,14 @@ SaveSettingBufferB_Error:
         Dim iData() As Short
         Dim lhKey As Integer
         Dim lResult As Integer
-        Dim lData As Integer
         Dim lValueType As Integer
         Dim lDataBufferSize As Integer
 
         On Error GoTo GetSettingBufferI_Error
 
         If Not IsNothing(Default_Renamed) Then
-            ' 8194 is VariantType.Array plus VariantType.Short, so the default is kept only when
-            ' it is a Short array; any other default becomes 0.
-            If VarType(Default_Renamed) = 8194 Then
+            ' The default is kept only when it is a Short array; any other value gives 0.
+            If VarType(Default_Renamed) = VariantType.Array + VariantType.Short Then
                 GetSettingBufferI = Default_Renamed
             Else
                 GetSettingBufferI = 0
@@ -386,9 +383,8 @@ SaveSettingBufferI_Error:
         On Error GoTo GetSettingBufferL_Error
 
         If Not IsNothing(Default_Renamed) Then
-            ' 8195 is VariantType.Array plus VariantType.Integer, so the default is kept only when
-            ' it is an Integer array; any other default becomes 0.
-            If VarType(Default_Renamed) = 8195 Then
+            ' The default is kept only when it is an Integer array; any other value gives 0.
+            If VarType(Default_Renamed) = VariantType.Array + VariantType.Integer Then
                 GetSettingBufferL = Default_Renamed
             Else
                 GetSettingBufferL = 0
