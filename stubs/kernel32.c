@@ -1,6 +1,6 @@
 /*
  * Stand-in for Windows's kernel32, built as libkernel32.so: Mono loads it for the
- * Declare ... Lib "kernel32" in clsMultiString. It holds the one function that a job
+ * Declare ... Lib "kernel32" in clsMultiString. It holds the one function that the code
  * calls, GetPrivateProfileStringA, which reads a value from an INI file. A file name
  * without a folder is looked for in the Windows directory, here the folder that the
  * WINDIR environment variable names.
